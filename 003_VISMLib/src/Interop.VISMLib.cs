@@ -1,0 +1,316 @@
+/*
+ * Lets .NET code drive a COM control: VisMClass sends a code string to the control as a BSTR
+ * through Execute and can show its About box, and the control calls back through the _DVisMEvents
+ * source interface with Executed or OnError. _DVisMEvents_EventProvider turns .NET event
+ * subscriptions into COM connection-point advises. Each handler added gets its own
+ * _DVisMEvents_SinkHelper, which is registered with the control's connection point and forwards
+ * the callback to that one delegate. The connection point is looked up on the first subscription
+ * and released when the last sink is removed, so the helper list and the connection point are
+ * either both set or both null.
+ */
+using System;
+using System.Reflection;
+using System.Runtime.CompilerServices;
+using System.Runtime.InteropServices;
+using System.Security;
+
+namespace VISMLib
+{
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ClassInterface(ClassInterfaceType.None)]
+    public sealed class _DVisMEvents_SinkHelper : _DVisMEvents
+    {
+        /// <summary>
+        /// A helper has only one of these two delegates set, by add_Executed or add_OnError; the
+        /// other stays null, so this sink ignores that event.
+        /// </summary>
+        public _DVisMEvents_ExecutedEventHandler m_ExecutedDelegate;
+        public _DVisMEvents_OnErrorEventHandler m_OnErrorDelegate;
+        /// <summary>
+        /// Cookie returned by IConnectionPoint.Advise; the remove methods pass it to Unadvise to
+        /// detach exactly this sink.
+        /// </summary>
+        public int m_dwCookie;
+        /// <summary>
+        /// Called by the control through the source interface; with no handler set, the call does
+        /// nothing.
+        /// </summary>
+        public void Executed()
+        {
+            if (m_ExecutedDelegate != null)
+            {
+                m_ExecutedDelegate();
+                return;
+            }
+        }
+
+        public void OnError()
+        {
+            if (m_OnErrorDelegate != null)
+            {
+                m_OnErrorDelegate();
+                return;
+            }
+        }
+
+        /// <summary>
+        /// Internal, so only code in this assembly, such as the event provider, creates sinks;
+        /// every field starts cleared until Advise and the add methods fill them in.
+        /// </summary>
+        internal _DVisMEvents_SinkHelper()
+        {
+            m_dwCookie = 0;
+            m_ExecutedDelegate = null;
+            m_OnErrorDelegate = null;
+        }
+    }
+
+    internal sealed partial class _DVisMEvents_EventProvider : _DVisMEvents_Event, IDisposable
+    {
+        /// <summary>
+        /// Set once by the constructor; Init asks it for the connection point of the event
+        /// interface.
+        /// </summary>
+        private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer
+                                            m_ConnectionPointContainer;
+        /// <summary>
+        /// Holds every advised sink of both events in subscription order; it is null before the
+        /// first add and again after the last remove.
+        /// </summary>
+        private System.Collections.ArrayList
+                                            m_aEventSinkHelpers;
+        private System.Runtime.InteropServices.ComTypes.IConnectionPoint
+                                            m_ConnectionPoint;
+        /// <summary>
+        /// Finds the connection point and creates an empty helper list; the add methods call it
+        /// under the lock, and only while m_ConnectionPoint is null.
+        /// </summary>
+        private void Init()
+        {
+            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp;
+            //Insert the event sink id in the byte array, changing it into a GUID
+            Guid g__VISMLib____DVisMEvents;
+            // These 16 bytes form the event interface id passed to FindConnectionPoint.
+            byte[] bytes__VISMLib____DVisMEvents = new byte[16];
+            bytes__VISMLib____DVisMEvents[0] = 130;
+            bytes__VISMLib____DVisMEvents[1] = 84;
+            bytes__VISMLib____DVisMEvents[2] = 247;
+            bytes__VISMLib____DVisMEvents[3] = 136;
+            bytes__VISMLib____DVisMEvents[4] = 116;
+            bytes__VISMLib____DVisMEvents[5] = 5;
+            bytes__VISMLib____DVisMEvents[6] = 208;
+            bytes__VISMLib____DVisMEvents[7] = 17;
+            bytes__VISMLib____DVisMEvents[8] = 128;
+            bytes__VISMLib____DVisMEvents[9] = 133;
+            bytes__VISMLib____DVisMEvents[10] = 0;
+            bytes__VISMLib____DVisMEvents[11] = 0;
+            bytes__VISMLib____DVisMEvents[12] = 192;
+            bytes__VISMLib____DVisMEvents[13] = 189;
+            bytes__VISMLib____DVisMEvents[14] = 53;
+            bytes__VISMLib____DVisMEvents[15] = 75;
+            g__VISMLib____DVisMEvents = new Guid(bytes__VISMLib____DVisMEvents);
+            m_ConnectionPointContainer.FindConnectionPoint(ref
+                                            g__VISMLib____DVisMEvents, out
+                                            tmp);
+            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;
+            m_aEventSinkHelpers = new System.Collections.ArrayList();
+        }
+
+        /// <summary>
+        /// Each subscription gets a separate sink and cookie, even when the same delegate is added
+        /// twice, so the control calls back once per subscription.
+        /// </summary>
+        public void add_Executed(_DVisMEvents_ExecutedEventHandler handler)
+        {
+            lock (this)
+            {
+                if (m_ConnectionPoint == null)
+                    Init();
+                int cookie;
+                _DVisMEvents_SinkHelper eventSinkHelper = new _DVisMEvents_SinkHelper();
+                m_ConnectionPoint.Advise(eventSinkHelper, out cookie);
+                eventSinkHelper.m_dwCookie = cookie;
+                eventSinkHelper.m_ExecutedDelegate = handler;
+                // Kept so that remove_Executed can find the sink by its delegate and unadvise its
+                // cookie.
+                m_aEventSinkHelpers.Add(eventSinkHelper);
+            }
+        }
+
+        /// <summary>
+        /// Detaches only the first sink whose Executed delegate equals handler; an unknown handler
+        /// or an empty subscription list leaves everything unchanged.
+        /// </summary>
+        public void remove_Executed(_DVisMEvents_ExecutedEventHandler handler)
+        {
+            lock (this)
+            {
+                if (m_aEventSinkHelpers == null)
+                    return;
+                int count = m_aEventSinkHelpers.Count;
+                for (int index1 = 0; index1 < count; ++index1)
+                {
+                    _DVisMEvents_SinkHelper sinkHelper = (_DVisMEvents_SinkHelper)m_aEventSinkHelpers[index1];
+                    if (sinkHelper.m_ExecutedDelegate != null && sinkHelper.m_ExecutedDelegate.Equals(handler))
+                    {
+                        m_aEventSinkHelpers.RemoveAt(index1);
+                        m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                        // count was read before RemoveAt, so count <= 1 means the list has just
+                        // become empty. For example, with one sink count is 1, that sink is
+                        // removed, and the connection point is released, so the next add runs Init
+                        // again.
+                        if (count <= 1)
+                        {
+                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            m_ConnectionPoint = null;
+                            m_aEventSinkHelpers = null;
+                        }
+                        break;
+                    }
+                }
+            }
+        }
+
+        /// <summary>
+        /// Works like add_Executed but stores the handler in m_OnErrorDelegate; sinks for both
+        /// events share one list and one connection point.
+        /// </summary>
+        public void add_OnError(_DVisMEvents_OnErrorEventHandler handler)
+        {
+            lock (this)
+            {
+                if (m_ConnectionPoint == null)
+                    Init();
+                int cookie;
+                _DVisMEvents_SinkHelper eventSinkHelper = new _DVisMEvents_SinkHelper();
+                m_ConnectionPoint.Advise(eventSinkHelper, out cookie);
+                eventSinkHelper.m_dwCookie = cookie;
+                eventSinkHelper.m_OnErrorDelegate = handler;
+                m_aEventSinkHelpers.Add(eventSinkHelper);
+            }
+        }
+
+        /// <summary>
+        /// Sinks added for Executed are skipped because their m_OnErrorDelegate is null; the shared
+        /// connection point is released only when no sinks of either event remain.
+        /// </summary>
+        public void remove_OnError(_DVisMEvents_OnErrorEventHandler handler)
+        {
+            lock (this)
+            {
+                if (m_aEventSinkHelpers == null)
+                    return;
+                int count = m_aEventSinkHelpers.Count;
+                for (int index1 = 0; index1 < count; ++index1)
+                {
+                    _DVisMEvents_SinkHelper sinkHelper = (_DVisMEvents_SinkHelper)m_aEventSinkHelpers[index1];
+                    if (sinkHelper.m_OnErrorDelegate != null && sinkHelper.m_OnErrorDelegate.Equals(handler))
+                    {
+                        m_aEventSinkHelpers.RemoveAt(index1);
+                        m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                        if (count <= 1)
+                        {
+                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            m_ConnectionPoint = null;
+                            m_aEventSinkHelpers = null;
+                        }
+                        break;
+                    }
+                }
+            }
+        }
+
+        /// <summary>
+        /// The container must implement IConnectionPointContainer; otherwise this cast throws
+        /// InvalidCastException here rather than at the first subscription.
+        /// </summary>
+        public _DVisMEvents_EventProvider(Object container)
+        {
+            m_ConnectionPointContainer = (System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)container;
+        }
+
+        public void Dispose()
+        {
+            Finalize();
+            GC.SuppressFinalize(this);
+        }
+    }
+
+    // COM class wrapper: VISMLib.VisM
+    [ComImport]
+    [DefaultMember("_VALUE")]
+    [Guid("88F75483-0574-11D0-8085-0000C0BD354B")]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
+    [ComSourceInterfaces("VISMLib._DVisMEvents\0\0")]
+    [ClassInterface(ClassInterfaceType.None)]
+    public class VisMClass : _DVisM, VisM, _DVisMEvents_Event
+    {
+        /// <summary>
+        /// Sends Code to the control under dispatch id 0x1a; nothing is returned, and the control
+        /// reports the outcome through the Executed and OnError events.
+        /// </summary>
+        [DispId(0x1a)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern void Execute([MarshalAs(UnmanagedType.BStr)] string Code);
+
+        /// <summary>
+        /// -552 is the standard COM dispatch id for showing a control's About box.
+        /// </summary>
+        [DispId(-552)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        public virtual extern void AboutBox();
+    }
+
+    // Interface _DVisM
+    [ComImport]
+    [DefaultMember("_VALUE")]
+    [Guid("88F75481-0574-11D0-8085-0000C0BD354B")]
+    [TypeLibType((short)0x1010)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    public interface _DVisM
+    {
+        /// <summary>
+        /// Uses the same dispatch ids as VisMClass, so a call through this interface or through the
+        /// class reaches the same control method.
+        /// </summary>
+        [DispId(0x1a)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void Execute([MarshalAs(UnmanagedType.BStr)] string Code);
+
+        [DispId(-552)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void AboutBox();
+    }
+
+    // COM source interface declaration
+    [ComImport]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    [Guid("88F75482-0574-11D0-8085-0000C0BD354B")]
+    public interface _DVisMEvents
+    {
+        /// <summary>
+        /// The control fires the events with dispatch ids 1 and 2; the sink helper implements this
+        /// interface to receive them.
+        /// </summary>
+        [DispId(0x00000001)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void Executed();
+
+        [DispId(0x00000002)]
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        void OnError();
+
+    }
+
+    // Event interface VISMLib._DVisMEvents
+    [ComVisible(false)]
+    public delegate void _DVisMEvents_OnErrorEventHandler();
+
+    /// <summary>
+    /// Both delegates take no arguments, matching the parameterless event methods, so handlers get
+    /// no details about the code that ran or the error.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _DVisMEvents_ExecutedEventHandler();
+}
