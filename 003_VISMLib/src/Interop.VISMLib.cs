@@ -259,6 +259,62 @@ namespace VISMLib
         [DispId(-552)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern void AboutBox();
+
+        [DispId(14)]
+        public virtual extern string Code { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(15)]
+        public virtual extern int Error { get; set; }
+        [DispId(16)]
+        public virtual extern string ErrorName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(17)]
+        public virtual extern int Interval { get; set; }
+        [DispId(18)]
+        public virtual extern string NameSpace { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(1)]
+        public virtual extern object P1 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(2)]
+        public virtual extern object P2 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(3)]
+        public virtual extern object P3 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(4)]
+        public virtual extern object P4 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(5)]
+        public virtual extern object P5 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(6)]
+        public virtual extern object P6 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(7)]
+        public virtual extern object P7 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(8)]
+        public virtual extern object P8 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(9)]
+        public virtual extern object P9 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(10)]
+        public virtual extern object PLIST { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(19)]
+        public virtual extern int TimeOut { get; set; }
+        [DispId(20)]
+        public virtual extern object VALUE { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(11)]
+        public virtual extern object P0 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(21)]
+        public virtual extern short ExecFlag { get; set; }
+        [DispId(22)]
+        public virtual extern object PDELIM { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(23)]
+        public virtual extern string FormName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(24)]
+        public virtual extern string ControlClasses { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(25)]
+        public virtual extern string MServer { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(12)]
+        public virtual extern bool ErrorTrap { get; set; }
+        [DispId(13)]
+        public virtual extern int LogMask { get; set; }
+        [DispId(0)]
+        public virtual extern object _VALUE { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+
+        public virtual extern event _DVisMEvents_ExecutedEventHandler Executed;
+        public virtual extern event _DVisMEvents_OnErrorEventHandler OnError;
     }
 
     // Interface _DVisM
@@ -280,6 +336,67 @@ namespace VISMLib
         [DispId(-552)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         void AboutBox();
+
+        [DispId(14)]
+        string Code { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(15)]
+        int Error { get; set; }
+        [DispId(16)]
+        string ErrorName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(17)]
+        int Interval { get; set; }
+        [DispId(18)]
+        string NameSpace { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(1)]
+        object P1 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(2)]
+        object P2 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(3)]
+        object P3 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(4)]
+        object P4 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(5)]
+        object P5 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(6)]
+        object P6 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(7)]
+        object P7 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(8)]
+        object P8 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(9)]
+        object P9 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(10)]
+        object PLIST { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(19)]
+        int TimeOut { get; set; }
+        [DispId(20)]
+        object VALUE { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(11)]
+        object P0 { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(21)]
+        short ExecFlag { get; set; }
+        [DispId(22)]
+        object PDELIM { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+        [DispId(23)]
+        string FormName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(24)]
+        string ControlClasses { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(25)]
+        string MServer { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(12)]
+        bool ErrorTrap { get; set; }
+        [DispId(13)]
+        int LogMask { get; set; }
+        [DispId(0)]
+        object _VALUE { [return: MarshalAs(UnmanagedType.Struct)] get; [param: MarshalAs(UnmanagedType.Struct)] set; }
+    }
+
+    // COM coclass interface: VISMLib.VisM
+    [ComImport]
+    [Guid("88F75481-0574-11D0-8085-0000C0BD354B")]
+    [CoClass(typeof(VisMClass))]
+    public interface VisM : _DVisM, _DVisMEvents_Event
+    {
     }
 
     // COM source interface declaration
@@ -313,4 +430,47 @@ namespace VISMLib
     /// </summary>
     [ComVisible(false)]
     public delegate void _DVisMEvents_ExecutedEventHandler();
+
+    // Events of VISMLib._DVisMEvents as .NET events
+    [ComEventInterface(typeof(_DVisMEvents), typeof(_DVisMEvents_EventProvider))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
+    public interface _DVisMEvents_Event
+    {
+        event _DVisMEvents_ExecutedEventHandler Executed;
+        event _DVisMEvents_OnErrorEventHandler OnError;
+    }
+
+    internal sealed partial class _DVisMEvents_EventProvider
+    {
+        event _DVisMEvents_ExecutedEventHandler _DVisMEvents_Event.Executed
+        {
+            add { add_Executed(value); }
+            remove { remove_Executed(value); }
+        }
+
+        event _DVisMEvents_OnErrorEventHandler _DVisMEvents_Event.OnError
+        {
+            add { add_OnError(value); }
+            remove { remove_OnError(value); }
+        }
+
+        /// <summary>
+        /// Called by Dispose: unadvises every sink still registered and releases the connection
+        /// point, so nothing stays advised on the control.
+        /// </summary>
+        public void Finalize()
+        {
+            lock (this)
+            {
+                if (m_ConnectionPoint == null)
+                    return;
+                foreach (_DVisMEvents_SinkHelper sinkHelper in m_aEventSinkHelpers)
+                    m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+            }
+        }
+    }
 }
