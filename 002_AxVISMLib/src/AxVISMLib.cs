@@ -630,6 +630,19 @@ namespace AxVISMLib
 		}
 
 		/// <summary>
+		/// Mono has no COM, and its AxHost.CreateHandle throws away from Windows. There the class
+		/// whose ProgId is VISMLib.VisM (the VisM stand-in beside the program) is attached as ocx
+		/// instead, with no native window; on Windows AxHost creates the control as before.
+		/// </summary>
+		protected override void CreateHandle()
+		{
+			if (Environment.OSVersion.Platform == PlatformID.Win32NT)
+				base.CreateHandle();
+			else if (ocx == null)
+				ocx = (VISMLib._DVisM)Microsoft.VisualBasic.Interaction.CreateObject("VISMLib.VisM", "");
+		}
+
+		/// <summary>
 		/// AxHost calls this once the COM object exists. GetOcx returns that object, and the cast
 		/// exposes the typed interface that every forwarder uses.
 		/// </summary>
