@@ -116,6 +116,16 @@ namespace AbaleZipLibrary
         /// </summary>
         [DispId(0xc23), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern abeError GetZipContents([In, Out, MarshalAs(UnmanagedType.IDispatch)] ref object xContents, [In] abeContentsFormat xFormat);
+        /// <summary>
+        /// The path or mask of the files that Zip puts in the archive.
+        /// </summary>
+        [DispId(0x3e8)]
+        public virtual extern string FilesToProcess { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        /// <summary>
+        /// The archive that Zip writes.
+        /// </summary>
+        [DispId(0x3e9)]
+        public virtual extern string ZipFilename { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
     }
 
     /// <summary>
@@ -202,6 +212,10 @@ namespace AbaleZipLibrary
         string GetErrorDescription([In] abeValueType xType, [In] int lValue);
         [DispId(0xc23), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         abeError GetZipContents([MarshalAs(UnmanagedType.IDispatch), In, Out] ref object xContents, [In] abeContentsFormat xFormat);
+        [DispId(0x3e8)]
+        string FilesToProcess { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(0x3e9)]
+        string ZipFilename { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
     }
 
     /// <summary>
@@ -238,5 +252,55 @@ namespace AbaleZipLibrary
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void GetCategoryName([In, ComAliasName("AbaleZipLibrary.PROPCAT")] int PROPCAT, [In] uint lcid, [MarshalAs(UnmanagedType.BStr)] out string pbstrName);
+    }
+
+    /// <summary>
+    /// Result of the zip operations: 0 is success, any other value a failure.
+    /// </summary>
+    public enum abeError
+    {
+        abeSuccess = 0,
+        abeNothingToDo = 1,
+        abeCannotWriteZipFile = 2
+    }
+
+    public enum abeCompressionError
+    {
+    }
+
+    public enum abeValueType
+    {
+    }
+
+    public enum abeContentsFormat
+    {
+    }
+
+    [ComImport, Guid("FC80F76C-03C6-48C1-96B1-45C6E87B1794"), CoClass(typeof(AbaleZipClass))]
+    public interface AbaleZip : IAbaleZip, _IAbaleZipEvents_Event
+    {
+    }
+
+    [ComImport, Guid("8756EB8D-233E-45A9-8432-89EF9AD24522"), CoClass(typeof(AbaleCompressionClass))]
+    public interface AbaleCompression : IAbaleCompression
+    {
+    }
+
+    [ComImport, Guid("DE8D428A-DBFA-4F4E-949E-E3B4480F69F6"), CoClass(typeof(AbaleZipItemsClass))]
+    public interface AbaleZipItems : IAbaleZipItems
+    {
+    }
+
+    /// <summary>
+    /// Source interface of the zip control's events; nothing here handles them.
+    /// </summary>
+    [ComImport, Guid("9E7BC5FB-B602-435A-89BE-681B5EBAA664"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+    public interface _IAbaleZipEvents
+    {
+    }
+
+    [ComVisible(false)]
+    public interface _IAbaleZipEvents_Event
+    {
     }
 }
