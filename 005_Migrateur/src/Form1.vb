@@ -293,7 +293,8 @@ Public Class Form1
 
         ' UBound greater than 0 means at least two processes share this executable's name, so this
         ' second copy quits.
-        If UBound(System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName)) > 0 Then
+        ' Mono names every other managed process mono-sgen, so CopiesDuProgramme finds them there.
+        If UBound(CopiesDuProgramme()) > 0 Then
             MsgBox("L'application est déjà ouverte.")
             End
         End If
