@@ -393,12 +393,16 @@ Public Class dsalite
         sr2.Close()
         ' The blank row guarantees at least one row, so the last row is always selected here.
         p1 = mytableentre.Rows.Count - 1
+        ' Mono's DataGrid sets a current cell only once it has a handle, which DataGrid3 in the
+        ' hidden Panel2 lacks, and shows the first row added to its empty list once bound again.
+        DataGrid3.DataSource = Nothing : DataGrid3.DataSource = mytableentre
+        Dim poignee As IntPtr = Panel2.Handle : poignee = DataGrid3.Handle
         If p1 > -1 Then DataGrid3.CurrentRowIndex = p1 : DataGrid3.Select(DataGrid3.CurrentRowIndex)
 
 
         ' When the check finds no path file, FindPath writes one, so CopierFichier has a folder
         ' list to read.
-        If System.IO.File.Exists(repertoire & "\StorageCardPath.txt") Then
+        If System.IO.File.Exists(repertoire & "StorageCardPath.txt") Then
         Else
             FindPath()
         End If
@@ -451,6 +455,9 @@ Public Class dsalite
 
         ' Both grids are emptied before refilling, so switching animals or filters never mixes
         ' records.
+        ' Mono's DataGrid breaks on a first row added to its empty list while bound, so each grid
+        ' is filled unbound.
+        DataGrid1.DataSource = Nothing
         mytable.Rows.Clear()
         mytablecode.Clear()
 
@@ -485,9 +492,11 @@ Public Class dsalite
             ligne = ligne + 1
             lng = sr.ReadByte
         Loop
+        DataGrid1.DataSource = mytable
         If ligne > 0 Then DataGrid1.CurrentRowIndex = ligne - 1 : DataGrid1.Select(DataGrid1.CurrentRowIndex)
 
         'remplis les données de codes ds myTable
+        DataGrid2.DataSource = Nothing
         ligne = 0
         ' Event lines start right after the lactation terminator and also end on a zero length
         ' byte.
@@ -553,6 +562,7 @@ Public Class dsalite
             If fin = 1 Then mytablecode.Rows.Add(r)
 
         Loop
+        DataGrid2.DataSource = mytablecode
         If ligne > 0 Then DataGrid2.CurrentRowIndex = ligne - 1 : DataGrid2.Select(DataGrid2.CurrentRowIndex)
 
 
@@ -630,7 +640,7 @@ Public Class dsalite
             ComboBox2.SelectedIndex = 30
             ComboBox3.SelectedIndex = 0
             ComboBox4.SelectedIndex = 0
-            If System.IO.File.Exists(repertoire & "\StorageCardPath.txt") Then
+            If System.IO.File.Exists(repertoire & "StorageCardPath.txt") Then
             Else
                 FindPath()
             End If
@@ -723,7 +733,10 @@ Public Class dsalite
             ' The file line puts date and animal in front, matching the three-way split in
             ' initialiseentre.
             code = ComboBox2.Text + "\" + ComboBox1.Text + "\" + code
+            ' Mono's DataGrid breaks on a first row added to its empty list while bound.
+            DataGrid3.DataSource = Nothing
             mytableentre.Rows.Add(smp)
+            DataGrid3.DataSource = mytableentre
 
             'données à rentrer ds le fichier entre.txt
             data(1) = code.Length
@@ -742,6 +755,8 @@ Public Class dsalite
             TextBox1.Text = ""
             code = ""
 
+            ' The entry must reach entre.txt before the file is copied.
+            dm.Close()
             CopierFichier()
         End If
         dm.Close()
@@ -770,6 +785,10 @@ Public Class dsalite
 
         If mytableentre.Rows.Count > 0 Then             ' ON EFFACE LE DATAROW
             mytableentre.Rows.RemoveAt(DataGrid3.CurrentCell.RowNumber)
+            ' Mono's DataGrid keeps its current and first shown rows past the end when the last row
+            ' goes: bound again, it is put back on the list's position.
+            DataGrid3.DataSource = Nothing : DataGrid3.DataSource = mytableentre
+            If mytableentre.Rows.Count > 0 Then DataGrid3.CurrentRowIndex = Me.BindingContext(mytableentre).Position
         Else
             MsgBox("Il n'y a aucune donnée à effacer", MsgBoxStyle.OkOnly)
         End If
@@ -978,6 +997,10 @@ Public Class dsalite
             ComboBox1.Text = DataGrid3.Item(b, 1)
             TextBox1.Text = DataGrid3.Item(b, 2)
             mytableentre.Rows.RemoveAt(DataGrid3.CurrentCell.RowNumber)
+            ' Mono's DataGrid keeps its current and first shown rows past the end when the last row
+            ' goes: bound again, it is put back on the list's position.
+            DataGrid3.DataSource = Nothing : DataGrid3.DataSource = mytableentre
+            If mytableentre.Rows.Count > 0 Then DataGrid3.CurrentRowIndex = Me.BindingContext(mytableentre).Position
         Else
             MsgBox("Il n'y a aucune donnée à modifier", MsgBoxStyle.OkOnly)
         End If
