@@ -11,6 +11,8 @@ Module Module1
 
         End Try
     End Sub
-    Private Declare Function FindWindow Lib "coredll.dll" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    ' A Declare passes its strings by reference, and Mono fails on a null one (the class name), so
+    ' the class name goes as a plain ANSI string.
+    Private Declare Function FindWindow Lib "coredll.dll" (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
     Private Declare Function postmessage Lib "coredll.dll" Alias "PostMessage" (ByVal Hwnd As IntPtr, ByVal msg As Integer, ByVal wpara As Integer, ByVal lparam As Integer) As Integer
 End Module
