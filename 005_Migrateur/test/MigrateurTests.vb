@@ -31,8 +31,18 @@ Public Class MigrateurTests
             For Each nom As String In {"Chemin", "CheminZIP"}
                 reglages(nom) = k.GetValue(nom)
             Next
-            k.SetValue("Chemin", chemin)
-            k.SetValue("CheminZIP", zip)
+        End Using
+        Regler("Chemin", chemin)
+        Regler("CheminZIP", zip)
+    End Sub
+
+    ''' <summary>
+    ''' Sets a setting and writes it out at once, for the programs started in their own process.
+    ''' </summary>
+    Private Shared Sub Regler(ByVal nom As String, ByVal valeur As String)
+        Using k As RegistryKey = Registry.CurrentUser.CreateSubKey(Cle)
+            k.SetValue(nom, valeur)
+            k.Flush()
         End Using
     End Sub
 
@@ -120,12 +130,14 @@ Public Class MigrateurTests
     Public Sub UnDeuxiemeExemplaireOuUnDossierAbsentAvertitPuisTermine()
         Dim premier As Process = Lancer()
         Dim principale As String = Fenetre("^Migrateur .GSA/.DSA$")
+        ' Mono runs Form1_Load, which looks for other copies, once the window is shown.
+        Threading.Thread.Sleep(5000)
         Dim second As Process = Lancer()
         Assert.True(TermineSur(second, "key --window " & Fenetre("^Migrateur$") & " Return"))
         Assert.False(premier.HasExited)
 
         ' Fichier / Quitter ends the first.
-        Assert.True(TermineSur(premier, "key --window " & principale & " --delay 500 alt+f q"))
+        Assert.True(TermineSur(premier, "mousemove --window " & principale & " 23 8 click 1 sleep 1 mousemove --window " & principale & " 36 28 click 1"))
 
         File.Delete(chemin & "dsa")
         Dim sansDsa As Process = Lancer()
@@ -143,7 +155,7 @@ Public Class MigrateurTests
         Xdotool(ClicDansLExport(150, 143))
         Assert.True(TermineSur(inconnu, "key --window " & Fenetre("^Migrateur$") & " Return"))
 
-        EcrireRegistre(Cle, "CheminZIP", chemin & "absent/")
+        Regler("CheminZIP", chemin & "absent/")
         Dim sansZip As Process = Lancer("12345678")
         Assert.True(TermineSur(sansZip, "key --window " & Fenetre("^Migrateur$") & " Return"))
     End Sub
