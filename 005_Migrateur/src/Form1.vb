@@ -171,34 +171,34 @@ Public Class Form1
                                 CLBTables.SetItemChecked(0, True)
                                 ProgressBar1.Value = 3
                             Case "Selecteurs"
-                                CLBTables.SetItemChecked(0, True)
+                                CLBTables.SetItemChecked(1, True)
                                 ProgressBar1.Value = 5
                             Case "Animal"
-                                CLBTables.SetItemChecked(1, True)
+                                CLBTables.SetItemChecked(2, True)
                                 ProgressBar1.Value = 7
                             Case "Evenement"
-                                CLBTables.SetItemChecked(2, True)
+                                CLBTables.SetItemChecked(3, True)
                                 ProgressBar1.Value = 20
                             Case "Velage"
-                                CLBTables.SetItemChecked(3, True)
+                                CLBTables.SetItemChecked(4, True)
                                 ProgressBar1.Value = 55
                             Case "Production"
-                                CLBTables.SetItemChecked(4, True)
+                                CLBTables.SetItemChecked(5, True)
                                 ProgressBar1.Value = 65
                             Case "Reservoir"
-                                CLBTables.SetItemChecked(5, True)
+                                CLBTables.SetItemChecked(6, True)
                                 ProgressBar1.Value = 85
                             Case "Quota"
-                                CLBTables.SetItemChecked(6, True)
+                                CLBTables.SetItemChecked(7, True)
                                 ProgressBar1.Value = 90
                             Case "Limbes"
-                                CLBTables.SetItemChecked(7, True)
+                                CLBTables.SetItemChecked(8, True)
                                 ProgressBar1.Value = 93
                             Case "NbrVeauAnne"
-                                CLBTables.SetItemChecked(8, True)
+                                CLBTables.SetItemChecked(9, True)
                                 ProgressBar1.Value = 95
                             Case "ActesRegie"
-                                CLBTables.SetItemChecked(9, True)
+                                CLBTables.SetItemChecked(10, True)
                                 ProgressBar1.Value = 97
                         End Select
                         ' Lets the checkbox and progress bar repaint during the long statement

@@ -218,7 +218,7 @@ Public Class MigrateurTests
 
         Dim base As String = chemin & "Dsa/a123.dsa"
         Assert.Equal({1L, 2L, 1L, 0L}, {Compter(base, "InfoTroupeau"), Compter(base, "Animal"), Compter(base, "Evenement"), Compter(base, "Quota")})
-        Assert.Equal({0, 1, 2, 10}, f1.CLBTables.CheckedIndices.Cast(Of Integer)())
+        Assert.Equal({0, 2, 3, 10}, f1.CLBTables.CheckedIndices.Cast(Of Integer)())
         Assert.Equal(100, f1.ProgressBar1.Value)
         Assert.Equal({"a123.dsa"}, f1.CheckedListBox2.Items.Cast(Of String)())
         Assert.Equal({"Opération terminée"}, messages)
