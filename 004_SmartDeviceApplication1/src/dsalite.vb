@@ -1079,10 +1079,11 @@ Public Class dsalite
 
     ''' <summary>
     ''' Setting txtAnimal runs txtAnimal_TextChanged, which shows the list again, so it is hidden
-    ''' afterwards; ComboBox1 is not changed here.
+    ''' afterwards; the picked name is then selected in ComboBox1, whose handler loads its record.
     ''' </summary>
     Private Sub lstAnimal_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstAnimal.SelectedIndexChanged
         txtAnimal.Text = lstAnimal.SelectedItem
+        ComboBox1.SelectedItem = txtAnimal.Text
         lstAnimal.Visible = False
     End Sub
 End Class

@@ -166,6 +166,8 @@ Public Class DsaliteTests
         dsa.lstAnimal.SelectedIndex = 1
         Assert.Equal("1002", dsa.txtAnimal.Text)
         Assert.False(dsa.lstAnimal.Visible)
+        Assert.Equal("1002", dsa.ComboBox1.SelectedItem)
+        Assert.Equal({"NAIS"}, Colonne(dsa.DataGrid2, "cc2"))
 
         dsa.txtAnimal.Text = ""
         Assert.Empty(dsa.lstAnimal.Items)
