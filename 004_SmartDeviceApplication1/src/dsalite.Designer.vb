@@ -214,26 +214,27 @@ Partial Class dsalite
         '
         'btnEXL
         '
+        ' The six buttons of Panel2 are 22 px high, not 16: Mono draws no caption on a 16 px button.
         Me.btnEXL.Location = New System.Drawing.Point(184, 152)
-        Me.btnEXL.Size = New System.Drawing.Size(40, 16)
+        Me.btnEXL.Size = New System.Drawing.Size(40, 22)
         Me.btnEXL.Text = "EXL"
         '
         'btnEXM
         '
         Me.btnEXM.Location = New System.Drawing.Point(100, 152)
-        Me.btnEXM.Size = New System.Drawing.Size(40, 16)
+        Me.btnEXM.Size = New System.Drawing.Size(40, 22)
         Me.btnEXM.Text = "EXM"
         '
         'btnEXR
         '
         Me.btnEXR.Location = New System.Drawing.Point(16, 152)
-        Me.btnEXR.Size = New System.Drawing.Size(40, 16)
+        Me.btnEXR.Size = New System.Drawing.Size(40, 22)
         Me.btnEXR.Text = "EXR"
         '
         'btnModif
         '
         Me.btnModif.Location = New System.Drawing.Point(96, 128)
-        Me.btnModif.Size = New System.Drawing.Size(64, 16)
+        Me.btnModif.Size = New System.Drawing.Size(64, 22)
         Me.btnModif.Text = "Modifier"
         '
         'txtMacro
@@ -245,7 +246,7 @@ Partial Class dsalite
         'btnDel
         '
         Me.btnDel.Location = New System.Drawing.Point(8, 128)
-        Me.btnDel.Size = New System.Drawing.Size(64, 16)
+        Me.btnDel.Size = New System.Drawing.Size(64, 22)
         Me.btnDel.Text = "Effacer"
         '
         'TextBox1
@@ -262,7 +263,7 @@ Partial Class dsalite
         'Button1
         '
         Me.Button1.Location = New System.Drawing.Point(192, 128)
-        Me.Button1.Size = New System.Drawing.Size(32, 16)
+        Me.Button1.Size = New System.Drawing.Size(32, 22)
         Me.Button1.Text = "Ok"
         '
         'ComboBox6

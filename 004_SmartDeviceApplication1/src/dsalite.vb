@@ -669,6 +669,8 @@ Public Class dsalite
         'populer myTable
         ajuste(sender)
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information "
+        ' Mono's DataGrid does not repaint its header when HeaderText changes, here and below.
+        DataGrid2.Invalidate()
 
     End Sub
 
@@ -677,6 +679,7 @@ Public Class dsalite
         ajuste(sender)
         ' Set after ajuste, so that method's own header reset does not overwrite it.
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information Mammite"
+        DataGrid2.Invalidate()
 
     End Sub
 
@@ -684,6 +687,7 @@ Public Class dsalite
         'populer myTable
         ajuste(sender)
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information Repro"
+        DataGrid2.Invalidate()
 
     End Sub
     ''' <summary>
