@@ -49,13 +49,14 @@ Partial Class frmEXM
 
         Label10 = New System.Windows.Forms.Label
         Label10.Parent = Me
-        Label10.Bounds = New System.Drawing.Rectangle(8, 8, 120, 16)
+        ' Label10 and Label1 are 18 px high, not 16: Mono draws no text taller than its label.
+        Label10.Bounds = New System.Drawing.Rectangle(8, 8, 120, 18)
         Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular)
         Label10.Text = "Date de l'évènement"
 
         Label1 = New System.Windows.Forms.Label
         Label1.Parent = Me
-        Label1.Bounds = New System.Drawing.Rectangle(8, 32, 56, 16)
+        Label1.Bounds = New System.Drawing.Rectangle(8, 32, 56, 18)
         Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular)
         Label1.Text = "Animal"
 

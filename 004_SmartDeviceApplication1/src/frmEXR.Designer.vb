@@ -100,17 +100,28 @@ Partial Class frmEXR
         '
         'Label10
         '
+        ' Label10 and Label1 are 18 px high, not 16: Mono draws no text taller than its label.
         Me.Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular)
         Me.Label10.Location = New System.Drawing.Point(8, 16)
-        Me.Label10.Size = New System.Drawing.Size(128, 16)
+        Me.Label10.Size = New System.Drawing.Size(128, 18)
         Me.Label10.Text = "Date de l'évènement"
         '
         'Label1
         '
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular)
         Me.Label1.Location = New System.Drawing.Point(152, 16)
-        Me.Label1.Size = New System.Drawing.Size(72, 16)
+        Me.Label1.Size = New System.Drawing.Size(72, 18)
         Me.Label1.Text = "Animal"
+        '
+        'lblDate
+        '
+        Me.lblDate.Location = New System.Drawing.Point(0, 40)
+        Me.lblDate.Size = New System.Drawing.Size(64, 16)
+        '
+        'lblAnimal
+        '
+        Me.lblAnimal.Location = New System.Drawing.Point(168, 40)
+        Me.lblAnimal.Size = New System.Drawing.Size(64, 16)
         '
         'btnOK
         '
