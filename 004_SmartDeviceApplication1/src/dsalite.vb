@@ -705,9 +705,11 @@ Public Class dsalite
 
         If ComboBox1.Text <> "" Then
             If TextBox1.Text <> "" Then
-                ' Free text gets a closing backslash; when it is blank, code keeps its prior
+                ' Free text gets a closing backslash unless it already ends with one, as a code
+                ' from EXM or put back by Modifier does; when it is blank, code keeps its prior
                 ' value, which is empty after load and after each entry.
-                code = TextBox1.Text & "\"
+                code = TextBox1.Text
+                If Not code.EndsWith("\") Then code = code & "\"
             End If
 
             'population des données du côte gauche (hors ComboBox7)
@@ -727,6 +729,12 @@ Public Class dsalite
             If txtMacro.Text <> "" Then code = code & txtMacro.Text                    'la macro entrée
 
 
+        End If
+        ' entre.txt keeps each line's length in one byte, so a longer entry is refused and stays in
+        ' the controls to be shortened.
+        If Len(ComboBox2.Text & "\" & ComboBox1.Text & "\" & code) > 255 Then
+            MsgBox("L'entrée dépasse 255 caractères", MsgBoxStyle.OkOnly)
+            code = ""
         End If
         If code <> "" Then
             'population de la datagrid3 pour l'affichage entrée

@@ -10,6 +10,7 @@ Public Class frmEXM
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Dim avant As String = code
 
         ' Each checked quarter and severity adds its token plus a "\" separator; the designer puts
         ' the quarters and the severities in separate panels, so at most one of each is added,
@@ -45,11 +46,10 @@ Public Class frmEXM
         rbMam1.Checked = False
         rbMam2.Checked = False
         rbMam3.Checked = False
-        ' code is reset only in frmEXM_Load, so text appended by an earlier click also triggers
-        ' MAMM. "MAMM" gets no trailing separator, so CMT follows it directly: Q2 with MAM1 gives
-        ' "Q2\MAM1\MAMM".
-        If code <> "" Then
-            code = code + "MAMM"
+        ' MAMM follows only a quarter or severity chosen in this click, not text left in code by
+        ' an earlier one, and gets its own separator: Q2 with MAM1 gives "Q2\MAM1\MAMM\".
+        If code <> avant Then
+            code = code + "MAMM" + "\"
         End If
         ' The CMT block is skipped only when all four quarters are blank.
         If (cboCMT1.Text = "" = True) And (cboCMT2.Text = "" = True) And (cboCMT3.Text = "" = True) And (cboCMT4.Text = "" = True) Then

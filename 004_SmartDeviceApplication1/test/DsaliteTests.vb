@@ -221,7 +221,7 @@ Public Class DsaliteTests
     End Sub
 
     <Fact>
-    Public Sub SansAnimalOuSansSaisieRienNEstEcrit()
+    Public Sub SansAnimalSansSaisieOuTropLongRienNEstEcrit()
         Demarrer("1/12/2026\1002\GST\")
         dsa.MenuEntre.PerformClick()
 
@@ -230,7 +230,13 @@ Public Class DsaliteTests
         dsa.ComboBox1.SelectedIndex = 0
         dsa.TextBox1.Text = ""
         dsa.Button1.PerformClick()
+        ' Longer than the log's length byte allows: a message, and the text stays to be shortened.
+        Dim messages = RepondreAuxMessages(DialogResult.OK)
+        dsa.TextBox1.Text = New String("A"c, 245)
+        dsa.Button1.PerformClick()
 
+        Assert.Equal({"L'entrée dépasse 255 caractères"}, messages)
+        Assert.Equal(245, dsa.TextBox1.Text.Length)
         Assert.Equal(2, Colonne(dsa.DataGrid3, "ce3").Length)
         Assert.Equal(Chaine("1/12/2026\1002\GST\"), File.ReadAllBytes("entre.txt"))
         Assert.False(File.Exists(Path.Combine(carte, "entre.txt")))
@@ -263,6 +269,10 @@ Public Class DsaliteTests
         Assert.Equal({"1001", "TT|Q1\"}, {dsa.ComboBox1.Text, dsa.TextBox1.Text})
         Assert.Equal(Chaine("1/12/2026\1002\GST\"), File.ReadAllBytes("entre.txt"))
         Assert.Equal(2, Colonne(dsa.DataGrid3, "ce1").Length)
+
+        ' Saved again, the code keeps its one closing backslash.
+        dsa.Button1.PerformClick()
+        Assert.Equal(Chaine("1/12/2026\1002\GST\").Concat(Chaine(aujourdhui & "\1001\TT|Q1\")), File.ReadAllBytes("entre.txt"))
     End Sub
 
     <Fact>
@@ -382,6 +392,7 @@ Public Class DsaliteTests
     Public Sub LExamenEXMDonneSonCodeALaSaisie()
         Demarrer()
         dsa.MenuEntre.PerformClick()
+        dsa.ComboBox1.SelectedIndex = 0
 
         AuProchain(Of frmEXM)(
             Sub(f)
@@ -394,7 +405,9 @@ Public Class DsaliteTests
             End Sub)
         dsa.btnEXM.PerformClick()
 
-        Assert.Equal("Q2\MAM1\MAMMCMT|N;1;;M\", dsa.TextBox1.Text)
+        Assert.Equal("Q2\MAM1\MAMM\CMT|N;1;;M\", dsa.TextBox1.Text)
+        dsa.Button1.PerformClick()
+        Assert.Equal("Q2\MAM1\MAMM\CMT|N;1;;M\", Colonne(dsa.DataGrid3, "ce3").Last())
     End Sub
 
     <Fact>
@@ -414,6 +427,14 @@ Public Class DsaliteTests
         f.cboTrait.SelectedItem = "Penicilline"
         f.btnOK.PerformClick()
         Assert.Equal("PEN\", Module1.code)
+
+        ' A second click keeps the first one's text, and MAMM follows its own quarter alone.
+        Module1.code = ""
+        f.rbQ1.Checked = True : f.rbMam2.Checked = True
+        f.btnOK.PerformClick()
+        f.cboTrait.SelectedItem = "Penicilline"
+        f.btnOK.PerformClick()
+        Assert.Equal("Q1\MAM2\MAMM\PEN\", Module1.code)
         f.Close()
     End Sub
 
