@@ -92,8 +92,9 @@ Public Class Form1
         End If
     End Function
     ''' <summary>
-    ''' Loads every checked SQL script into a fresh copy of the template database. The buttons are
-    ''' disabled because the DoEvents calls below let clicks reach the form mid-run.
+    ''' Loads every checked SQL script into a fresh copy of the template database. The buttons and
+    ''' the script list, whose checked items the loop walks, are disabled because the DoEvents calls
+    ''' below let clicks reach the form mid-run.
     ''' </summary>
     Private Sub Migre()
         Me.Cursor = Cursors.WaitCursor
@@ -101,6 +102,7 @@ Public Class Form1
         Button2.Enabled = False
         BTZip.Enabled = False
         BTNavig.Enabled = False
+        CheckedListBox1.Enabled = False
         Dim i As Integer
         Dim febx As Object
         Dim ligne, nomtable, nomfich As String
@@ -229,6 +231,7 @@ Public Class Form1
                 ' visible.
                 Me.Height = 490
                 Me.Cursor = Cursors.Default
+                If Not ficSql Is Nothing Then ficSql.Close()
             End Try
             con.Close()
         Next
@@ -242,6 +245,7 @@ Public Class Form1
         Button2.Enabled = True
         BTZip.Enabled = True
         BTNavig.Enabled = True
+        CheckedListBox1.Enabled = True
         MsgBox("Opération terminée")
     End Sub
     ''' <summary>

@@ -122,9 +122,10 @@ Public Class Form2
                 End
             End If
         Catch exc As Exception
-            ' An exception only shows a message and returns normally, so Button1_Click goes on
-            ' with whatever file is on disk.
+            ' An exception ends the program too, so Button1_Click never goes on with a stale or
+            ' missing file.
             MsgBox(exc.Message & " Erreur pendant la création du fichier temporaire " & notroup & "_Export.sql", MsgBoxStyle.Critical)
+            End
         End Try
     End Sub
 
@@ -258,10 +259,10 @@ Public Class Form2
             MsgBox("Erreur dans le troupeau: " & LeFichier & "  Pour la table [" & derniertable & "] " & Chr(13) & _
                  exc.Message & Chr(13) & "Ligne en Erreur: " & lastline)
             Cursor = Cursors.Default
-
+            ' The rest of the file is skipped, so the program ends without zipping the partly
+            ' filled database.
+            End
         End Try
-        ' After a failed statement the rest of the file is skipped, yet the connection is still
-        ' closed and the zip is still built from the partly filled database.
         cn2.Close()
 
         '***Fin de:   TRAITEMET DU FICHIER SQL , DES QU'UN FICHIER DSA EST CREE

@@ -150,6 +150,13 @@ Public Class MigrateurTests
         Assert.True(TermineSur(annule, ClicDansLExport(230, 143)))
         Assert.Empty(Directory.GetFiles(chemin & "Dsa"))
 
+        ' A statement that fails: its message, then the end, with no archive.
+        File.WriteAllLines(chemin & "gsa/X12345678.gsa", {"Animal" & vbTab & "1001" & vbTab & "Bella"})
+        Dim echec As Process = Lancer("12345678")
+        Xdotool(ClicDansLExport(150, 143))
+        Assert.True(TermineSur(echec, "key --window " & Fenetre("^Migrateur$") & " Return"))
+        Assert.Empty(Directory.GetFiles(zip))
+
         ' OK on a herd that the server does not know: "Erreur fatale", then the end.
         Dim inconnu As Process = Lancer("99999999")
         Xdotool(ClicDansLExport(150, 143))
@@ -210,9 +217,12 @@ Public Class MigrateurTests
                      "INSERT INTO Animal VALUES ('1001', 'Bella', 'HO', '2021-03-14')",
                      "INSERT INTO Animal VALUES ('1002', 'Rosie', 'HO', '2021-09-02')",
                      "INSERT INTO Evenement VALUES ('1001', '2026-02-11', 'VELA', 'Veau')")
+        EcrireScript("456", "INSERT INTO InfoTroupeau VALUES ('456', 'Ferme', 'Luc', '2026-12-01')")
         Dim f1 = DirectCast(Demarrer(), Form1)
-        f1.CheckedListBox1.SetItemChecked(0, True)
+        f1.CheckedListBox1.SetItemChecked(f1.CheckedListBox1.Items.IndexOf("123_Export.sql"), True)
         Dim messages = RepondreAuxMessages(DialogResult.OK)
+        ' A click on the script list mid-run, which reaches it only while the list is enabled.
+        AuProchain(Of Form1)(Sub(f) If f.CheckedListBox1.Enabled Then f.CheckedListBox1.SetItemChecked(f.CheckedListBox1.Items.IndexOf("456_Export.sql"), True))
 
         f1.Button3.PerformClick()
 
