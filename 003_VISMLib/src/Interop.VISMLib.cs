@@ -321,7 +321,7 @@ namespace VISMLib
     [ComImport]
     [DefaultMember("_VALUE")]
     [Guid("88F75481-0574-11D0-8085-0000C0BD354B")]
-    [TypeLibType((short)0x1010)]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FHidden)]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DVisM
     {

@@ -20,7 +20,7 @@ namespace AbaleZipLibrary
     /// Has no managed state: each extern method forwards to the COM object, and the
     /// abeCompressionError result carries the status instead of an exception.
     /// </summary>
-    [ComImport, TypeLibType((short) 6), ClassInterface((short) 0), Guid("EC53AF8C-5CBD-4C08-A957-9C211E314C64")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed), ClassInterface(ClassInterfaceType.None), Guid("EC53AF8C-5CBD-4C08-A957-9C211E314C64")]
     public class AbaleCompressionClass : IAbaleCompression, AbaleCompression
     {
         /// <summary>
@@ -48,7 +48,7 @@ namespace AbaleZipLibrary
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x1388)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string GetErrorDescription([In] int lValue);
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc((short) 0x40), DispId(-552)]
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc(TypeLibFuncFlags.FHidden), DispId(-552)]
         public virtual extern void AboutBox();
     }
 
@@ -58,7 +58,7 @@ namespace AbaleZipLibrary
     /// exclude masks between calls, so the mask calls must come before the operation that uses
     /// them.
     /// </summary>
-    [ComImport, TypeLibType((short) 6), ClassInterface((short) 0), ComSourceInterfaces(typeof(_IAbaleZipEvents)), Guid("109F62DD-A274-4F75-9A88-3F982B953547")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces(typeof(_IAbaleZipEvents)), Guid("109F62DD-A274-4F75-9A88-3F982B953547")]
     public class AbaleZipClass : IAbaleZip, AbaleZip, _IAbaleZipEvents_Event
     {
         /// <summary>
@@ -92,7 +92,7 @@ namespace AbaleZipLibrary
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0xc1e)]
         public virtual extern abeError GetZipFileInformation(out int lNbFiles, out int lCompressedSize, out int lUncompressedSize, out short nCompressionRatio, out bool bSpanned);
-        [TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(-552)]
+        [TypeLibFunc(TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(-552)]
         public virtual extern void AboutBox();
         /// <summary>
         /// Writes the result under sDestFilename; the source is whichever archive the instance
@@ -142,14 +142,14 @@ namespace AbaleZipLibrary
     /// Exposes archive entries only through enumeration, so callers iterate with foreach and cannot
     /// index into the collection.
     /// </summary>
-    [ComImport, Guid("26D1D5B4-E3E7-4716-A9C2-65EB95B89DC6"), ClassInterface((short) 0)]
+    [ComImport, Guid("26D1D5B4-E3E7-4716-A9C2-65EB95B89DC6"), ClassInterface(ClassInterfaceType.None)]
     public class AbaleZipItemsClass : IAbaleZipItems, AbaleZipItems, IEnumerable
     {
         /// <summary>
         /// The custom marshaler wraps the COM enumerator in a .NET IEnumerator, so each item
         /// arrives as an object to be cast by the caller.
         /// </summary>
-        [DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc((short) 0x41)]
+        [DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc(TypeLibFuncFlags.FRestricted | TypeLibFuncFlags.FHidden)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         public virtual extern IEnumerator GetEnumerator();
     }
@@ -158,7 +158,7 @@ namespace AbaleZipLibrary
     /// Declares the same members and DispIds as AbaleCompressionClass; the two must stay in step or
     /// calls through the interface will reach the wrong member.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("8756EB8D-233E-45A9-8432-89EF9AD24522")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual), Guid("8756EB8D-233E-45A9-8432-89EF9AD24522")]
     public interface IAbaleCompression
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0xbb8)]
@@ -172,7 +172,7 @@ namespace AbaleZipLibrary
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0x1388)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string GetErrorDescription([In] int lValue);
-        [DispId(-552), TypeLibFunc((short) 0x40), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+        [DispId(-552), TypeLibFunc(TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void AboutBox();
     }
 
@@ -180,7 +180,7 @@ namespace AbaleZipLibrary
     /// Mirrors AbaleZipClass member for member with matching DispIds and marshaling, so code can
     /// hold the object through this interface alone.
     /// </summary>
-    [ComImport, Guid("FC80F76C-03C6-48C1-96B1-45C6E87B1794"), TypeLibType((short) 0x1040)]
+    [ComImport, Guid("FC80F76C-03C6-48C1-96B1-45C6E87B1794"), TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     public interface IAbaleZip
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0xbb8)]
@@ -201,7 +201,7 @@ namespace AbaleZipLibrary
         abeError TestZipFile([In] bool bCheckCompressedData);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0xc1e)]
         abeError GetZipFileInformation(out int lNbFiles, out int lCompressedSize, out int lUncompressedSize, out short nCompressionRatio, out bool bSpanned);
-        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(-552), TypeLibFunc((short) 0x40)]
+        [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(-552), TypeLibFunc(TypeLibFuncFlags.FHidden)]
         void AboutBox();
         [DispId(0xc88), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         abeError Convert([MarshalAs(UnmanagedType.BStr), In] string sDestFilename);
@@ -222,14 +222,14 @@ namespace AbaleZipLibrary
     /// Inherits IEnumerable so foreach works on the collection, and redeclares GetEnumerator with
     /// the COM marshaling attached.
     /// </summary>
-    [ComImport, TypeLibType((short) 0x1040), Guid("DE8D428A-DBFA-4F4E-949E-E3B4480F69F6")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual), Guid("DE8D428A-DBFA-4F4E-949E-E3B4480F69F6")]
     public interface IAbaleZipItems : IEnumerable
     {
         /// <summary>
         /// The new modifier hides the inherited IEnumerable.GetEnumerator, so calls go through this
         /// COM-bound declaration and its custom marshaler.
         /// </summary>
-        [DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc((short) 0x41)]
+        [DispId(-4), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc(TypeLibFuncFlags.FRestricted | TypeLibFuncFlags.FHidden)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.5000.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         new IEnumerator GetEnumerator();
     }
@@ -238,7 +238,7 @@ namespace AbaleZipLibrary
     /// Declared as IUnknown-based, so calls go through the vtable in declaration order; the two
     /// methods must stay in this order.
     /// </summary>
-    [ComImport, Guid("4D07FC10-F931-11CE-B001-00AA006884E5"), InterfaceType((short) 1)]
+    [ComImport, Guid("4D07FC10-F931-11CE-B001-00AA006884E5"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface ICategorizeProperties
     {
         /// <summary>
