@@ -87,32 +87,8 @@ namespace VISMLib
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp;
-            //Insert the event sink id in the byte array, changing it into a GUID
-            Guid g__VISMLib____DVisMEvents;
-            // These 16 bytes form the event interface id passed to FindConnectionPoint.
-            byte[] bytes__VISMLib____DVisMEvents = new byte[16];
-            bytes__VISMLib____DVisMEvents[0] = 130;
-            bytes__VISMLib____DVisMEvents[1] = 84;
-            bytes__VISMLib____DVisMEvents[2] = 247;
-            bytes__VISMLib____DVisMEvents[3] = 136;
-            bytes__VISMLib____DVisMEvents[4] = 116;
-            bytes__VISMLib____DVisMEvents[5] = 5;
-            bytes__VISMLib____DVisMEvents[6] = 208;
-            bytes__VISMLib____DVisMEvents[7] = 17;
-            bytes__VISMLib____DVisMEvents[8] = 128;
-            bytes__VISMLib____DVisMEvents[9] = 133;
-            bytes__VISMLib____DVisMEvents[10] = 0;
-            bytes__VISMLib____DVisMEvents[11] = 0;
-            bytes__VISMLib____DVisMEvents[12] = 192;
-            bytes__VISMLib____DVisMEvents[13] = 189;
-            bytes__VISMLib____DVisMEvents[14] = 53;
-            bytes__VISMLib____DVisMEvents[15] = 75;
-            g__VISMLib____DVisMEvents = new Guid(bytes__VISMLib____DVisMEvents);
-            m_ConnectionPointContainer.FindConnectionPoint(ref
-                                            g__VISMLib____DVisMEvents, out
-                                            tmp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)tmp;
+            Guid eventInterfaceId = typeof(_DVisMEvents).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 
@@ -148,12 +124,12 @@ namespace VISMLib
                 if (m_aEventSinkHelpers == null)
                     return;
                 int count = m_aEventSinkHelpers.Count;
-                for (int index1 = 0; index1 < count; ++index1)
+                for (int i = 0; i < count; ++i)
                 {
-                    _DVisMEvents_SinkHelper sinkHelper = (_DVisMEvents_SinkHelper)m_aEventSinkHelpers[index1];
+                    _DVisMEvents_SinkHelper sinkHelper = (_DVisMEvents_SinkHelper)m_aEventSinkHelpers[i];
                     if (sinkHelper.m_ExecutedDelegate != null && sinkHelper.m_ExecutedDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(index1);
+                        m_aEventSinkHelpers.RemoveAt(i);
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         // count was read before RemoveAt, so count <= 1 means the list has just
                         // become empty. For example, with one sink count is 1, that sink is
@@ -201,12 +177,12 @@ namespace VISMLib
                 if (m_aEventSinkHelpers == null)
                     return;
                 int count = m_aEventSinkHelpers.Count;
-                for (int index1 = 0; index1 < count; ++index1)
+                for (int i = 0; i < count; ++i)
                 {
-                    _DVisMEvents_SinkHelper sinkHelper = (_DVisMEvents_SinkHelper)m_aEventSinkHelpers[index1];
+                    _DVisMEvents_SinkHelper sinkHelper = (_DVisMEvents_SinkHelper)m_aEventSinkHelpers[i];
                     if (sinkHelper.m_OnErrorDelegate != null && sinkHelper.m_OnErrorDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(index1);
+                        m_aEventSinkHelpers.RemoveAt(i);
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if (count <= 1)
                         {
