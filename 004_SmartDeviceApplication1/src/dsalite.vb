@@ -1,7 +1,7 @@
 Option Explicit On 
 ''' <summary>
 ''' Loads a herd file of per-cow records into three grids bound to DataTables, and keeps a log of
-''' entered exam codes in entre.txt. Form1_Load reads the herd file header, the animal names into
+''' entered exam codes in entre.txt. dsalite_Load reads the herd file header, the animal names into
 ''' ComboBox1 and each animal's byte offset into liste, and keeps the file open in sr. Choosing an
 ''' animal or a filter runs ajuste, which seeks to that offset and fills the lactation grid, the
 ''' event grid and the summary labels. initialiseentre loads macros, date choices and the existing
@@ -45,7 +45,7 @@ Public Class dsalite
     ''' </summary>
     Dim liste(1) As Integer
     ''' <summary>
-    ''' Herd file stream, opened in Form1_Load and closed only by Menufermer, so ajuste can seek in
+    ''' Herd file stream, opened in dsalite_Load and closed only by Menufermer, so ajuste can seek in
     ''' it at any time.
     ''' </summary>
     Dim sr As System.IO.FileStream
@@ -72,7 +72,7 @@ Public Class dsalite
     ''' their grid styles, then calls initialiseentre, which adds rows to mytableentre and so needs
     ''' its columns to exist first.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dsalite_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim entree(100) As Byte
         Dim a, i, w, x, z As Integer
         Dim g As String
@@ -428,7 +428,7 @@ Public Class dsalite
     End Sub
 
     ''' <summary>
-    ''' Releases the herd file kept open since Form1_Load, then closes the form.
+    ''' Releases the herd file kept open since dsalite_Load, then closes the form.
     ''' </summary>
     Private Sub Menufermer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menufermer.Click
         sr.Close()
@@ -665,7 +665,7 @@ Public Class dsalite
     ''' <summary>
     ''' No filter: ajuste keeps every event when the sender is not a filter menu.
     ''' </summary>
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFTous.Click
+    Private Sub MenuFTous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFTous.Click
         'populer myTable
         ajuste(sender)
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information "

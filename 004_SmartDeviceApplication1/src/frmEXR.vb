@@ -27,7 +27,7 @@ Public Class frmEXR
         lblDate.Text = dat
         cboETG.Visible = False
         TabControl1.SelectedIndex = 0
-        ' Makes OK return DialogResult.OK to whoever shows the form, while Button1_Click still
+        ' Makes OK return DialogResult.OK to whoever shows the form, while btnOK_Click still
         ' builds code from the inputs.
         btnOK.DialogResult = DialogResult.OK
 
@@ -52,7 +52,7 @@ Public Class frmEXR
     ''' the chosen text, but only when the text is not blank. Example: with only Chaleur, vulva
     ''' Enflée and heat in 5 days chosen, code becomes "CHAL\VULV|ENFLÉ\C|5\EXR".
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         'Observation
         If chkChal.Checked = True Then
@@ -295,10 +295,10 @@ Public Class frmEXR
     End Sub
 
     ''' <summary>
-    ''' Cancel resets the same inputs as Button1_Click without touching code, then closes the form.
+    ''' Cancel resets the same inputs as btnOK_Click without touching code, then closes the form.
     ''' code keeps the value frmEXR_Load gave it.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnuler.Click
+    Private Sub btnAnnuler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnuler.Click
         'Observation
         chkChal.Checked = False
         chkECMU.Checked = False

@@ -327,7 +327,7 @@ Public Class Form1
     ''' <summary>
     ''' Converts each chosen .gsa file into an SQL script through VisM1, then lists the scripts.
     ''' </summary>
-    Private Sub Button2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim troupeau As String
         Dim fich As FileInfo
         Dim fichiers As OpenFileDialog = New OpenFileDialog

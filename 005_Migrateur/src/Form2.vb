@@ -16,7 +16,7 @@ Public Class Form2
     ''' </summary>
     Public Function Extraire(ByVal str As String, ByVal SousStr As String, ByVal ind As Integer)
         Dim i As Integer
-        Dim badr(100) As Integer
+        Dim indsep(100) As Integer
         Dim deb(100) As Integer
         Dim fin(100) As Integer
         Dim nbr As Integer
@@ -43,32 +43,32 @@ Public Class Form2
             End Try
         Else
             nbr = 0
-            ' For longer delimiters, badr holds the 1-based position of the last character of each
-            ' match, found case-insensitively; badr(0) stays 0 so the first field starts at the
+            ' For longer delimiters, indsep holds the 1-based position of the last character of each
+            ' match, found case-insensitively; indsep(0) stays 0 so the first field starts at the
             ' beginning of the string.
-            badr(1) = InStr(str, SousStr, CompareMethod.Text) + (Len(SousStr) - 1)
+            indsep(1) = InStr(str, SousStr, CompareMethod.Text) + (Len(SousStr) - 1)
 
             nbr = 1
-            Do Until badr(nbr) <= 0
+            Do Until indsep(nbr) <= 0
                 nbr = nbr + 1
                 ' Each search restarts at the last character of the previous match. When nothing
-                ' more is found, InStr gives 0, pos becomes Len(SousStr)-1, badr(nbr) is left at 0
+                ' more is found, InStr gives 0, pos becomes Len(SousStr)-1, indsep(nbr) is left at 0
                 ' and the loop ends, so nbr is the match count plus one.
-                pos = InStr(badr(nbr - 1), str, SousStr, CompareMethod.Text) + (Len(SousStr) - 1)
+                pos = InStr(indsep(nbr - 1), str, SousStr, CompareMethod.Text) + (Len(SousStr) - 1)
                 If pos = 0 Then Exit Do
                 If pos > Len(SousStr) - 1 Then
-                    badr(nbr) = pos
+                    indsep(nbr) = pos
                 End If
             Loop
             ' This extra slot closes the final field at the end of the string.
-            badr(nbr) = Len(str)
+            indsep(nbr) = Len(str)
             deb(0) = 0
             fin(0) = 0
             For i = 0 To nbr - 1
-                deb(i) = badr(i)
+                deb(i) = indsep(i)
                 ' fin(i) is the 1-based start of the next match, so the length fin-deb-1 stops
                 ' just before it.
-                fin(i) = badr(i + 1) - (Len(SousStr) - 1)
+                fin(i) = indsep(i + 1) - (Len(SousStr) - 1)
                 If i = nbr - 1 Then fin(i) = Len(str) + 1
             Next
             Extraire = ""
@@ -136,7 +136,7 @@ Public Class Form2
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim lig As String
         Dim lastline As String
-        Dim froup As String
+        Dim sChainetable As String
         Dim derniertable As String
         Dim sr As StreamReader
         Dim dao As OleDbCommand
@@ -199,12 +199,12 @@ Public Class Form2
 
             lig = sr.ReadLine
             While Not lig Is Nothing
-                ' froup is the text between "INTO " and " VALUES". A line without "INTO " yields
-                ' an empty string, which compares equal to the still unset derniertable, so no
-                ' progress step fires for it.
-                froup = Extraire(Extraire(lig, "INTO ", 2), " VALUES", 1)
-                If Not derniertable = froup Then
-                    derniertable = froup
+                ' sChainetable is the text between "INTO " and " VALUES". A line without "INTO "
+                ' yields an empty string, which compares equal to the still unset derniertable, so
+                ' no progress step fires for it.
+                sChainetable = Extraire(Extraire(lig, "INTO ", 2), " VALUES", 1)
+                If Not derniertable = sChainetable Then
+                    derniertable = sChainetable
                     ' The progress values are fixed per table and assume the file lists the tables
                     ' in this order. A name missing from this list changes derniertable but leaves
                     ' the bar and label as they were.
