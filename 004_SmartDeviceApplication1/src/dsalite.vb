@@ -964,16 +964,12 @@ Public Class dsalite
     ''' on OK, TextBox1 takes the current value of code.
     ''' </summary>
     Private Sub btnEXR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEXR.Click
-        Dim f As New frmEXR
-
-
         animal = ComboBox1.Text
         dat = ComboBox2.Text
         Dim x As DialogResult = frmEXR.ShowDialog()
         If x = DialogResult.OK Then
             TextBox1.Text = code
         End If
-        f.Close()
 
     End Sub
 
@@ -981,15 +977,12 @@ Public Class dsalite
     ''' Same flow as btnEXR, using the frmEXM field instance.
     ''' </summary>
     Private Sub btnEXM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEXM.Click
-        Dim f As New frmEXM
-
         animal = ComboBox1.Text
         dat = ComboBox2.Text
         Dim x As DialogResult = frmEXM.ShowDialog()
         If x = DialogResult.OK Then
             TextBox1.Text = code
         End If
-        f.Close()
 
     End Sub
 

@@ -329,7 +329,6 @@ Public Class Form1
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim troupeau As String
-        Dim fich As FileInfo
         Dim fichiers As OpenFileDialog = New OpenFileDialog
         Dim mess As Boolean = False
         'paramètres de la boite de dialogue
@@ -444,7 +443,6 @@ Public Class Form1
         Dim InfosVersion As AssemblyInfo
         Dim Lavariable As String
         Dim DirInfo As DirectoryInfo
-        Dim fi As IO.FileInfo
         Dim LeFichier As String
         Dim NbFichiers As Integer
         Dim febx As Object
