@@ -143,6 +143,9 @@ Public Class frmEXM
         ' Because the OK button carries DialogResult.OK, pressing it after this handler runs
         ' returns OK to a caller that shows the form as a dialog.
         btnOK.DialogResult = DialogResult.OK
+        ' Mono's ShowDialog keeps the DialogResult of the last showing, so after an OK a close by
+        ' Annuler would count as OK too; .NET starts each showing at None.
+        DialogResult = DialogResult.None
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -30,6 +30,9 @@ Public Class frmEXR
         ' Makes OK return DialogResult.OK to whoever shows the form, while btnOK_Click still
         ' builds code from the inputs.
         btnOK.DialogResult = DialogResult.OK
+        ' Mono's ShowDialog keeps the DialogResult of the last showing, so after an OK a close by
+        ' Annuler would count as OK too; .NET starts each showing at None.
+        DialogResult = DialogResult.None
 
         ' A blank first entry lets SelectedIndex = 0 mean "no value" in the reset code. The list
         ' then holds 1 to 21, so index n is day n.

@@ -332,6 +332,9 @@ Public Class DsaliteTests
     Public Sub AnnulerEXRRemetLesChoixAZeroEtFerme()
         Demarrer()
         dsa.MenuEntre.PerformClick()
+        ' An earlier OK on the same dialog must not make Annuler count as OK.
+        AuProchain(Of frmEXR)(Sub(f) f.btnOK.PerformClick())
+        dsa.btnEXR.PerformClick()
         dsa.TextBox1.Text = "VACC"
 
         AuProchain(Of frmEXR)(
@@ -408,6 +411,11 @@ Public Class DsaliteTests
         Assert.Equal("Q2\MAM1\MAMM\CMT|N;1;;M\", dsa.TextBox1.Text)
         dsa.Button1.PerformClick()
         Assert.Equal("Q2\MAM1\MAMM\CMT|N;1;;M\", Colonne(dsa.DataGrid3, "ce3").Last())
+
+        dsa.TextBox1.Text = "VACC"
+        AuProchain(Of frmEXM)(Sub(f) f.Button2.PerformClick())
+        dsa.btnEXM.PerformClick()
+        Assert.Equal("VACC", dsa.TextBox1.Text)
     End Sub
 
     <Fact>
