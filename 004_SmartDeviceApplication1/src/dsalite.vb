@@ -621,6 +621,9 @@ Public Class dsalite
 
         ' Resets the header; the filter menu handlers set their own text after this returns.
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information "
+        ' Mono's DataGrid does not repaint its header when HeaderText changes. The repaint comes
+        ' after the caller returns, so it also shows a filter menu's own header.
+        DataGrid2.Invalidate()
 
 
 
@@ -669,8 +672,6 @@ Public Class dsalite
         'populer myTable
         ajuste(sender)
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information "
-        ' Mono's DataGrid does not repaint its header when HeaderText changes, here and below.
-        DataGrid2.Invalidate()
 
     End Sub
 
@@ -679,7 +680,6 @@ Public Class dsalite
         ajuste(sender)
         ' Set after ajuste, so that method's own header reset does not overwrite it.
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information Mammite"
-        DataGrid2.Invalidate()
 
     End Sub
 
@@ -687,7 +687,6 @@ Public Class dsalite
         'populer myTable
         ajuste(sender)
         DataGrid2.TableStyles(0).GridColumnStyles(2).HeaderText = "Information Repro"
-        DataGrid2.Invalidate()
 
     End Sub
     ''' <summary>
